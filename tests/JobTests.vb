@@ -14,7 +14,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Job1_StartWithoutValidKeyShowsRegistration()
-        For Each key As String In New String() {Nothing, "1"}
+        For Each key As String In New String() {Nothing, "1", "123456789012345678901"}
             If key Is Nothing Then
                 Registry.LocalMachine.CreateSubKey("Software\LBS\").DeleteValue("fruit", False)
             Else
@@ -44,6 +44,7 @@ Public Class JobTests
 
     <Fact> Sub Job3_SettingsComeBackAtNextStart()
         main = StartBehindGate()
+        Assert.Equal("9600,N,8,1", main.txtbaud.Text)
         main.txtbaud.Text = "4800,E,7,2"
         main.txtport.Text = "3"
         main.RadioButton1.Checked = True
@@ -121,9 +122,9 @@ Public Class JobTests
         main = StartBehindGate()
         Connect(main, "9600,N,8,1")
         ReadFar(0)
-        main.RichTextBox1.Text = "AB[13][10]" & vbLf & "CD"
+        main.RichTextBox1.Text = "AB[13][10]" & vbLf & "CD" & vbLf & "E[66"
         Assert.Empty(Dialogs(AddressOf main.Button6.PerformClick))
-        Assert.Equal("AB" & ControlChars.CrLf & ControlChars.CrLf & "CD" & ControlChars.CrLf, ReadFar(10))
+        Assert.Equal("AB" & ControlChars.CrLf & ControlChars.CrLf & "CD" & ControlChars.CrLf & "E" & ControlChars.CrLf, ReadFar(13))
         main.RichTextBox1.Text = "[x]"
         Assert.Contains("""x""", MessageText(Dialogs(AddressOf main.Button6.PerformClick).Single()))
     End Sub
