@@ -85,6 +85,9 @@ err:
 
 
 err:
+        If Not myConnection Is Nothing Then myConnection.Close()
+        MsgBox("Error in Function:ExecuteNonQuery" & vbCrLf & _
+            Err.Description & Err.Number)
     End Sub
 
     Public Function driveserial() As String

@@ -1,4 +1,4 @@
-' One test a job of ../shared/JOBS.md, through the program's own forms.
+' One test a job of ../shared/JOBS.md, through the program's own forms, and one of ExecuteNonQuery's error path.
 Public Class JobTests
     Implements IDisposable
     Dim main As Form1
@@ -85,7 +85,7 @@ Public Class JobTests
         main.CheckBox2.Checked = True
         Connect(main, "9600,N,8,1")
         SendFar("A" & ControlChars.CrLf)
-        Assert.True(WaitFor(Function() main.rtb1.Text = "(65)(13)(10)"))
+        Assert.True(WaitFor(Function() main.rtb1.Text = "(65)(13)|(10)" & ControlChars.CrLf))
         Assert.StartsWith("A", main.rtb2.Text)
         main.CheckBox2.Checked = False
         SendFar("B")
@@ -103,6 +103,11 @@ Public Class JobTests
         ' nothing, so the braces that make + and ( literal on .NET can't be tried here.
         SendFar("Wedge 42.")
         Assert.True(WaitFor(Function() main.RichTextBox1.Text = "Wedge 42."), main.RichTextBox1.Text)
+        ' What SendKeys refuses (Mono refuses {(}) is said in a message, and what arrives is still shown.
+        main.CheckBox2.Checked = True
+        SendFar("(42)")
+        Dialogs(Sub() WaitFor(Function() main.rtb2.Text = "(42)"))
+        Assert.Equal("(42)", main.rtb2.Text)
     End Sub
 
     <Fact> Sub Job8_ClearDataStartsAfresh()
@@ -142,6 +147,15 @@ Public Class JobTests
         Assert.Contains(main.Text, about.Label1.Text)
     End Sub
 
+    <Fact> Sub Job12_ExitClosesThePortAndSavesTheSettings()
+        main = StartBehindGate()
+        Connect(main, "4800,N,8,1")
+        main.MenuItem3.PerformClick()
+        Assert.True(main.IsDisposed)
+        Assert.False(main.AxNETComm1.PortOpen)
+        Assert.Equal("4800,N,8,1", Registry.LocalMachine.OpenSubKey("Software\TORVEZA\").GetValue("fullbaud"))
+    End Sub
+
     <Fact> Sub Job13_DonateHandsThePageToTheBrowser()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
@@ -152,5 +166,9 @@ Public Class JobTests
         main.Button7.PerformClick()
         Assert.True(WaitFor(Function() File.Exists(folder & "/opened") AndAlso File.ReadAllText(folder & "/opened") <> ""))
         Assert.Equal("http://www.vendor.example/rs-232_monitor.htm" & vbLf, File.ReadAllText(folder & "/opened"))
+    End Sub
+
+    <Fact> Sub ExecuteNonQueryReportsAStatementThatFails()
+        Assert.StartsWith("Error in Function:ExecuteNonQuery", MessageText(Dialogs(Sub() ExecuteNonQuery("DELETE FROM items")).Single()))
     End Sub
 End Class
