@@ -11,7 +11,7 @@ Module SharedGlobals
     Public strDSN As String = "Order System"
     Public strUID As String = "OrderSystem"
     Public strPwd As String = "<db-password>"
-    Public strDabaseName As String = "Order System"
+    Public strDatabaseName As String = "Order System"
     Public licensenumber As Integer
     Public users As Integer
     Public applicationPath As String = Application.StartupPath
