@@ -1,5 +1,5 @@
-' One test a job of ../shared/JOBS.md, through the program's own forms, and one of ExecuteNonQuery's error path.
-Public Class JobTests
+' One test for each thing that the program does, through its own forms, and one of ExecuteNonQuery's error path.
+Public Class ProgramTests
     Implements IDisposable
     Dim main As Form1
 
@@ -13,7 +13,7 @@ Public Class JobTests
         If Not main Is Nothing Then main.Close()
     End Sub
 
-    <Fact> Sub Job1_StartWithoutValidKeyShowsRegistration()
+    <Fact> Sub StartWithoutValidKeyShowsRegistration()
         For Each key As String In New String() {Nothing, "1", "123456789012345678901"}
             If key Is Nothing Then
                 Registry.LocalMachine.CreateSubKey("Software\LBS\").DeleteValue("fruit", False)
@@ -27,7 +27,7 @@ Public Class JobTests
         Next
     End Sub
 
-    <Fact> Sub Job2_WrongKeysAreStoredAndRefused()
+    <Fact> Sub WrongKeysAreStoredAndRefused()
         Dim registration As New RegistrationForm
         Disarm(registration)
         registration.Show()
@@ -42,7 +42,7 @@ Public Class JobTests
         registration.Close()
     End Sub
 
-    <Fact> Sub Job3_SettingsComeBackAtNextStart()
+    <Fact> Sub SettingsComeBackAtNextStart()
         main = StartBehindGate()
         Assert.Equal("9600,N,8,1", main.txtbaud.Text)
         main.txtbaud.Text = "4800,E,7,2"
@@ -57,7 +57,7 @@ Public Class JobTests
         Assert.True(main.RadioButton1.Checked And Not main.RadioButton2.Checked And main.CheckBox1.Checked And main.CheckBox2.Checked)
     End Sub
 
-    <Fact> Sub Job4_ConnectOpensThePortAtTheSettings()
+    <Fact> Sub ConnectOpensThePortAtTheSettings()
         main = StartBehindGate()
         Assert.Equal("Com Port Error", Connect(main, "9600,X").Single().Text)
         Assert.Equal("Closed", main.lblstatus.Text)
@@ -71,7 +71,7 @@ Public Class JobTests
         Assert.Contains(" ixon", line)
     End Sub
 
-    <Fact> Sub Job5_DisconnectClosesAndSaysWhenAlreadyClosed()
+    <Fact> Sub DisconnectClosesAndSaysWhenAlreadyClosed()
         main = StartBehindGate()
         Connect(main, "9600,N,8,1")
         Assert.Empty(Dialogs(AddressOf main.Button3.PerformClick))
@@ -80,7 +80,7 @@ Public Class JobTests
         Assert.Equal("Error Port Already Closed", MessageText(Dialogs(AddressOf main.Button3.PerformClick).Single()))
     End Sub
 
-    <Fact> Sub Job6_ReceivedDataShowsAsTextAndCodesWhenDisplayIsOn()
+    <Fact> Sub ReceivedDataShowsAsTextAndCodesWhenDisplayIsOn()
         main = StartBehindGate()
         main.CheckBox2.Checked = True
         Connect(main, "9600,N,8,1")
@@ -92,7 +92,7 @@ Public Class JobTests
         Assert.True(WaitFor(Function() main.rtb1.Text = "" And main.rtb2.Text = ""))
     End Sub
 
-    <Fact> Sub Job7_WedgeTypesReceivedTextLiterally()
+    <Fact> Sub WedgeTypesReceivedTextLiterally()
         main = StartBehindGate()
         main.CheckBox1.Checked = True
         Connect(main, "9600,N,8,1")
@@ -110,7 +110,7 @@ Public Class JobTests
         Assert.Equal("(42)", main.rtb2.Text)
     End Sub
 
-    <Fact> Sub Job8_ClearDataStartsAfresh()
+    <Fact> Sub ClearDataStartsAfresh()
         main = StartBehindGate()
         main.CheckBox2.Checked = True
         Connect(main, "9600,N,8,1")
@@ -123,7 +123,7 @@ Public Class JobTests
         Assert.Equal("B", main.rtb2.Text)
     End Sub
 
-    <Fact> Sub Job9_TransmitSendsEachLineWithCodesAndCrLf()
+    <Fact> Sub TransmitSendsEachLineWithCodesAndCrLf()
         main = StartBehindGate()
         Connect(main, "9600,N,8,1")
         ReadFar(0)
@@ -134,20 +134,20 @@ Public Class JobTests
         Assert.Contains("""x""", MessageText(Dialogs(AddressOf main.Button6.PerformClick).Single()))
     End Sub
 
-    <Fact> Sub Job10_AsciiChartListsCodesWithCharacters()
+    <Fact> Sub AsciiChartListsCodesWithCharacters()
         main = StartBehindGate()
         Dim chart As ascii_chart = Dialogs(AddressOf main.Button4.PerformClick).Single()
         Assert.Contains("65 = A", chart.ListBox1.Items.Cast(Of String))
         Assert.Contains("13 = CR", chart.ListBox1.Items.Cast(Of String))
     End Sub
 
-    <Fact> Sub Job11_AboutShowsTheProgramsName()
+    <Fact> Sub AboutShowsTheProgramsName()
         main = StartBehindGate()
         Dim about As AboutForm = Dialogs(AddressOf main.MenuItem2.PerformClick).Single()
         Assert.Contains(main.Text, about.Label1.Text)
     End Sub
 
-    <Fact> Sub Job12_ExitClosesThePortAndSavesTheSettings()
+    <Fact> Sub ExitClosesThePortAndSavesTheSettings()
         main = StartBehindGate()
         Connect(main, "4800,N,8,1")
         main.MenuItem3.PerformClick()
@@ -156,7 +156,7 @@ Public Class JobTests
         Assert.Equal("4800,N,8,1", Registry.LocalMachine.OpenSubKey("Software\TORVEZA\").GetValue("fullbaud"))
     End Sub
 
-    <Fact> Sub Job13_DonateHandsThePageToTheBrowser()
+    <Fact> Sub DonateHandsThePageToTheBrowser()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         File.WriteAllText(folder & "/Iexplore.exe", "#!/bin/sh" & vbLf & "echo ""$@"" > " & folder & "/opened" & vbLf)
